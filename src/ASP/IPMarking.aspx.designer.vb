@@ -679,7 +679,7 @@ Namespace ASP
             Me.UpdatePanel1 = panel
             panel.ContentTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf Me.__BuildControl__control11))
             panel.ID = "UpdatePanel1"
-            CType(panel, IAttributeAccessor).SetAttribute("style", "margin-left: 3px")
+            TryCast(CObj(panel), IAttributeAccessor)?.SetAttribute("style", "margin-left: 3px")
             Return panel
         End Function
 

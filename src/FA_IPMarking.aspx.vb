@@ -128,8 +128,8 @@ Public Class FA_IPMarking
                     ' The counts are refreshed before switching to the Marked tab so the buttons
                     ' reflect the save.
                     FillMarkedStatus()
-                    FillRepeater(False)
                     grdMarking.PageIndex = 0
+                    FillRepeater(False)
                     _genFun.RunScript(Me, "SetActiveButtonClass('btnMarked');", True)
                     hdnAttrId.Value = "btnMarked"
                 Else
@@ -248,7 +248,7 @@ Public Class FA_IPMarking
             ' Each slice between matches is HTML-encoded, so the span tags are the only raw markup
             ' in the result.
             result.Append(HttpUtility.HtmlEncode(text.Substring(pos, m.Index - pos)))
-            result.Append("<span style='color:red'>").Append(HttpUtility.HtmlEncode(filter)).Append("</span>")
+            result.Append("<span style='color:red'>").Append(HttpUtility.HtmlEncode(m.Value)).Append("</span>")
             ' Regex.Matches returns non-overlapping matches in order, so the next slice starts
             ' after this one. For example, "Ward Rent" with filter "Rent" gives "Ward " plus a red
             ' "Rent".
@@ -275,7 +275,7 @@ Public Class FA_IPMarking
             Else
                 grdMarking.DataSource = Nothing
                 grdMarking.DataBind()
-                _genFun.RunScript(Me, "ShowError('Warning','No data Found')", False)
+                _genFun.RunScript(Me, "ShowError('Warning','No data Found')", True)
                 Exit Sub
             End If
 

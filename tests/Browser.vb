@@ -37,8 +37,11 @@ Public Class Browser
         Return New Web.Script.Serialization.JavaScriptSerializer().Deserialize(Of Dictionary(Of String, String))(answer)("d")
     End Function
 
-    ''' <summary>Posts the form back with its fields, the changes given, and the event's target and argument.</summary>
-    Public Sub PostBack(target As String, Optional argument As String = "", Optional changes As Dictionary(Of String, String) = Nothing)
+    ''' <summary>
+    ''' Posts the form back with its fields, the changes given, and the event's target and argument;
+    ''' partial as the UpdatePanel does, answered by the panel's new content and scripts alone.
+    ''' </summary>
+    Public Sub PostBack(target As String, Optional argument As String = "", Optional changes As Dictionary(Of String, String) = Nothing, Optional partialPostBack As Boolean = False)
         Dim form As Dictionary(Of String, String) = Inputs().Where(Function(i) i("type") <> "button").ToDictionary(Function(i) i("name"), Function(i) i("value"))
         form("__EVENTTARGET") = target
         form("__EVENTARGUMENT") = argument
@@ -47,7 +50,13 @@ Public Class Browser
                 form(change.Key) = change.Value
             Next
         End If
+        If partialPostBack Then
+            form("ScriptManager1") = "UpdatePanel1|" & target
+            form("__ASYNCPOST") = "true"
+            _client.DefaultRequestHeaders.Add("X-MicrosoftAjax", "Delta=true")
+        End If
         Send(HttpMethod.Post, PageUrl, form)
+        _client.DefaultRequestHeaders.Remove("X-MicrosoftAjax")
     End Sub
 
     ''' <summary>The name, type and value of each input of the page.</summary>

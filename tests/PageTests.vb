@@ -129,6 +129,31 @@ Public Class PageTests
     End Sub
 
     <Fact>
+    Public Sub SearchFindingNothing_WarnsAfterPartialPostback()
+        Dim browser As New Browser("H1")
+        browser.PostBack("btnView", , New Dictionary(Of String, String) From {{"hdnAttrId", "btnMarked"}, {"txtSearch", "zzz"}}, partialPostBack:=True)
+        Assert.Matches("\|scriptStartupBlock\|ScriptContentNoTags\|ShowError\('Warning','No data Found'\)", browser.Html)
+    End Sub
+
+    <Fact>
+    Public Sub SaveFromSecondPage_ShowsMarkedFromFirstPage()
+        MapCategories("H6", 15)
+        Dim browser As New Browser("H6")
+        browser.PostBack("grdMarking", "Page$2", New Dictionary(Of String, String) From {{"hdnAttrId", "btnTotal"}})
+        Assert.Equal("Tonsillectomy", browser.Rows()(0))
+        browser.PostBack("btSave", , New Dictionary(Of String, String) From {{"grdMarking$ctl02$txtAccount", "Ward Rent"}, {"grdMarking$ctl02$hdnAccCode", "4005"}})
+        Assert.Equal("16", browser.Value("btnMarked"))
+        Assert.Equal(15, browser.Rows().Count)
+        Assert.Equal("Appendectomy", browser.Rows()(0))
+    End Sub
+
+    <Fact>
+    Public Sub LoadAjax_KeepsTheAccountsOwnTextWhereItMarksTheMatch()
+        Dim list As String = New Browser("H1").LoadAjax("{""paramData"":{""Type"":""Account"",""sFilter"":""rent"",""CtrlId"":""box1""}}")
+        Assert.Contains(">Ward <span style='color:red'>Rent</span></a>", list)
+    End Sub
+
+    <Fact>
     Public Sub LoadAjax_ErrorIsLogged()
         Dim logFile As String = Path.Combine(TestDatabase.RepositoryRoot(), "FAInterface.log")
         Dim logLength As Long = If(File.Exists(logFile), New FileInfo(logFile).Length, 0)

@@ -32,7 +32,7 @@ Public Class PageTests
     Public Sub Open_WithNothingPending_OpensOnTotal()
         MapCategories("H8", 18)
         Dim browser As New Browser("H8")
-        Assert.Contains("$('#btnTotal').trigger('click')", browser.Html)
+        Assert.Contains("$('#btnTotal').trigger('click');", browser.Html)
         Assert.Contains("SetVisibility('T');", browser.Html)
     End Sub
 

@@ -26,9 +26,10 @@ Namespace Cylaza.Mediware.CAS.Core
         ''' <summary>
         ''' Registers the script with the page's ScriptManager, so it runs after a full load and after
         ''' an UpdatePanel postback. Each call has a key of its own, so no call replaces another.
+        ''' Mono joins a full page's scripts into one block, so each ends its statement.
         ''' </summary>
         Public Sub RunScript(page As Page, script As String, addScriptTags As Boolean)
-            ScriptManager.RegisterStartupScript(page, page.GetType(), Guid.NewGuid().ToString(), script, addScriptTags)
+            ScriptManager.RegisterStartupScript(page, page.GetType(), Guid.NewGuid().ToString(), If(addScriptTags, script & ";", script), addScriptTags)
         End Sub
 
         Public Sub AddToLogFile(message As String, ex As Exception, moduleName As String, userName As String)

@@ -18,7 +18,7 @@ fi
 dotnet build src/App.vbproj -nologo -v q
 
 version=$(ls /etc/postgresql | sort -n | tail -1)
-pg_ctlcluster "$version" main start 2>/dev/null || true
+pg_ctlcluster "$version" main start >/dev/null 2>&1 || true
 until pg_isready -q -h 127.0.0.1; do sleep 1; done
 if ! su postgres -c "psql -tAc \"SELECT 1 FROM pg_database WHERE datname = 'fainterface'\"" | grep -q 1; then
     su postgres -c "psql -q -c \"CREATE ROLE fainterface LOGIN PASSWORD 'fainterface'\"" 2>/dev/null || true

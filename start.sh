@@ -19,7 +19,8 @@ dotnet build src/App.vbproj -nologo -v q
 
 version=$(ls /etc/postgresql | sort -n | tail -1)
 pg_ctlcluster "$version" main start >/dev/null 2>&1 || true
-until pg_isready -q -h 127.0.0.1; do sleep 1; done
+for try in $(seq 60); do pg_isready -q -h 127.0.0.1 && break; sleep 1; done
+pg_isready -q -h 127.0.0.1
 if ! su postgres -c "psql -tAc \"SELECT 1 FROM pg_database WHERE datname = 'fainterface'\"" | grep -q 1; then
     su postgres -c "psql -q -c \"CREATE ROLE fainterface LOGIN PASSWORD 'fainterface'\"" 2>/dev/null || true
     su postgres -c "createdb -O fainterface fainterface"
@@ -32,5 +33,6 @@ pkill -f 'fastcgi-mono-server4.exe' 2>/dev/null || true
 mkdir -p /tmp/fainterface-nginx
 nohup fastcgi-mono-server4 /applications=/:"$root" /socket=tcp:127.0.0.1:9000 > host/fastcgi.log 2>&1 &
 nginx -p "$root/" -c host/nginx.conf
-until curl -sf -o /dev/null http://127.0.0.1:8080/stubs/Login.aspx; do sleep 1; done
+for try in $(seq 60); do curl -sf -o /dev/null http://127.0.0.1:8080/stubs/Login.aspx && break; sleep 1; done
+curl -sf -o /dev/null http://127.0.0.1:8080/stubs/Login.aspx
 echo "Open http://127.0.0.1:8080/FAInterface/IPMarking.aspx"

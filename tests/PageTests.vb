@@ -13,8 +13,9 @@ Public Class PageTests
     End Sub
 
     Private Shared Sub MapCategories(hoCode As String, count As Integer)
-        Dim codes As IEnumerable(Of String) = New FAInterfaceBLL().GetIPMapping(hoCode, True, "", "", "", Nothing).AsEnumerable().Take(count).Select(Function(r) r("PC_CODE").ToString())
-        Call New FAInterfaceBLL().SaveIPMapping(codes.Select(Function(c) New FAAccountMapDto With {.HospitalCode = hoCode, .MainCode = c, .AccountCode1 = "4001"}).ToList())
+        Dim bll As New FAInterfaceBLL
+        Dim codes As IEnumerable(Of String) = bll.GetIPMapping(hoCode, True, "", "", "", Nothing).AsEnumerable().Take(count).Select(Function(r) r("PC_CODE").ToString())
+        bll.SaveIPMapping(codes.Select(Function(c) New FAAccountMapDto With {.HospitalCode = hoCode, .MainCode = c, .AccountCode1 = "4001"}).ToList())
     End Sub
 
     <Fact>

@@ -116,7 +116,6 @@ Public Class FA_IPMarking
                 Next
             End With
 
-            rData = New Object
             rData = _FAInterfaceBLL.SaveIPMapping(_listRequest)
 
             ' Only a Boolean result shows a message. Any other return type leaves the page
@@ -182,7 +181,6 @@ Public Class FA_IPMarking
         Dim _FAInterfaceBLL As New FAInterfaceBLL
         Dim _dtAutoComplete As New DataTable
         Dim sb As System.Text.StringBuilder = New System.Text.StringBuilder
-        sb.Append("")
         Try
             ' Len of a missing session value is 0, so callers get a one-item "Session Expired"
             ' list instead of suggestions.
